@@ -306,6 +306,22 @@ Public Class Utilidades
 
     Public Shared Property ip As String
 
+    ''' <summary>
+    ''' The usuarios table, read once through NuevaConexion() on first use and kept for the
+    ''' process.
+    ''' </summary>
+    Public Shared ReadOnly Property ListaUsuarios As List(Of usuarios)
+        Get
+            If _ListaUsuarios Is Nothing Then
+                Using bd = NuevaConexion()
+                    _ListaUsuarios = bd.usuarios.ToList
+                End Using
+            End If
+            Return _ListaUsuarios
+        End Get
+    End Property
+    Private Shared _ListaUsuarios As List(Of usuarios)
+
     Public Shared Function NuevaConexion(ByVal bd As tsl5.Datos.BBDD, Optional ByVal AbrirConexion As Boolean = False) As OFICINACONCURSOSEntities
         Try
             Dim bdOC = Utilidades.Conectar(bd.Servidor, bd.DataBase, bd.Usuario, bd.Password, bd.Puerto, AbrirConexion:=AbrirConexion)
