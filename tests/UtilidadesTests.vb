@@ -127,7 +127,8 @@ Public Class UtilidadesTests
             Dim oculta = modificaciones.Createmodificaciones(0, 0, False)
             oculta.tiposavisos = tiposavisos.Createtiposavisos(id + 1, "Oculta")
             p.modificaciones.Add(oculta)
-            p.expedientepublicaciones.Add(expedientepublicaciones.Createexpedientepublicaciones(id, 0, "Entrada", Now, 1))
+            p.expedientepublicaciones.Add(expedientepublicaciones.Createexpedientepublicaciones(0, 0, "Entrada", Now, 1))
+            p.expedientepublicaciones.Add(expedientepublicaciones.Createexpedientepublicaciones(0, 0, "Salida", Now, 1))
             Dim etiqueta = etiquetaspublicaciones.Createetiquetaspublicaciones(0, 0, 0)
             etiqueta.etiquetas = etiquetas.Createetiquetas(id, "arquitectura")
             etiqueta.publicaciones = p
@@ -143,7 +144,9 @@ Public Class UtilidadesTests
             Assert.Equal(New Byte() {1, 2, 3}, p.FicheroImagen.Fichero)
             Assert.Equal("Concurso - <span class=""ColorAviso"">Prórroga</span>", p.TituloExtendidoWeb)
             Assert.Equal("<p>Prórroga</p>", p.listaModificaciones)
-            Assert.Equal("Entrada", p.expedientepublicaciones.Single().Descripcion)
+            Dim expediente = p.expedientepublicaciones.OrderBy(Function(x) x.idExpediente).ToList()
+            Assert.Equal({"Entrada", "Salida"}, expediente.Select(Function(x) x.Descripcion))
+            Assert.True(expediente(0).idExpediente > 0 AndAlso expediente(1).idExpediente > expediente(0).idExpediente)
             Assert.Equal("arquitectura", bd.etiquetaspublicaciones.Single(Function(x) x.idPublicacion = idPublicacion).etiquetas.Descripcion)
         End Using
     End Sub
