@@ -36,8 +36,7 @@ Public Class expedientepublicaciones
     End Function
 
     ''' <summary>
-    ''' Only idExpediente is marked as entity key, so only its setter skips equal values.
-    ''' idPublicacion is an ordinary property.
+    ''' idExpediente and idPublicacion together are the entity key, so their setters skip equal values.
     ''' </summary>
     <EdmScalarProperty(EntityKeyProperty:=True, IsNullable:=False)>
     <DataMemberAttribute()>
@@ -54,16 +53,18 @@ Public Class expedientepublicaciones
         End Set
     End Property
 
-    <EdmScalarProperty(EntityKeyProperty:=False, IsNullable:=False)>
+    <EdmScalarProperty(EntityKeyProperty:=True, IsNullable:=False)>
     <DataMemberAttribute()>
     Public Property idPublicacion() As Integer
         Get
             Return _idPublicacion
         End Get
         Set(ByVal value As Integer)
-            ReportPropertyChanging("idPublicacion")
-            _idPublicacion = StructuralObject.SetValidValue(value, "idPublicacion")
-            ReportPropertyChanged("idPublicacion")
+            If (_idPublicacion <> value) Then
+                ReportPropertyChanging("idPublicacion")
+                _idPublicacion = StructuralObject.SetValidValue(value, "idPublicacion")
+                ReportPropertyChanged("idPublicacion")
+            End If
         End Set
     End Property
 

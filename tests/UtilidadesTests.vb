@@ -147,6 +147,10 @@ Public Class UtilidadesTests
             Dim expediente = p.expedientepublicaciones.OrderBy(Function(x) x.idExpediente).ToList()
             Assert.Equal({"Entrada", "Salida"}, expediente.Select(Function(x) x.Descripcion))
             Assert.True(expediente(0).idExpediente > 0 AndAlso expediente(1).idExpediente > expediente(0).idExpediente)
+            ' The same case on another publication is another entry.
+            Dim otra = expedientepublicaciones.Createexpedientepublicaciones(expediente(0).idExpediente, idPublicacion + 1, "Otra publicación", Now, 1)
+            bd.expedientepublicaciones.Attach(otra)
+            Assert.NotSame(expediente(0), bd.ObjectStateManager.GetObjectStateEntry(otra.EntityKey).Entity)
             Assert.Equal("arquitectura", bd.etiquetaspublicaciones.Single(Function(x) x.idPublicacion = idPublicacion).etiquetas.Descripcion)
         End Using
     End Sub
