@@ -16,13 +16,13 @@ Public Class EntidadesTests
     End Function
 
     <Fact>
-    Public Sub J5_RequiredPropertiesRefuseNothing()
+    Public Sub RequiredPropertiesRefuseNothing()
         Assert.ThrowsAny(Of ConstraintException)(Function() publicaciones.Createpublicaciones(1, Nothing, "C", "F", 0, True, False, 0))
         Assert.ThrowsAny(Of ConstraintException)(Function() ambitos.Createambitos(1, Nothing))
     End Sub
 
     <Fact>
-    Public Sub J6_TitleWithVisibleNoticesNewestFirst()
+    Public Sub TitleWithVisibleNoticesNewestFirst()
         Dim p = Publicacion()
         p.modificaciones.Add(Modificacion(3, True, "x", tiposavisos.Createtiposavisos(1, "A")))
         p.modificaciones.Add(Modificacion(5, True, "y", tiposavisos.Createtiposavisos(2, "B")))
@@ -33,7 +33,7 @@ Public Class EntidadesTests
     End Sub
 
     <Fact>
-    Public Sub J6_HiddenModificationsAndOnesWithoutNoticeAddNothing()
+    Public Sub HiddenModificationsAndOnesWithoutNoticeAddNothing()
         Dim p = Publicacion()
         Assert.Equal("T", p.TituloExtendido)
         Assert.Equal("T", p.TituloExtendidoWeb)
@@ -47,7 +47,7 @@ Public Class EntidadesTests
     End Sub
 
     <Fact>
-    Public Sub J7_ScopeAndDescriptorWithTheirCapitalisedForms()
+    Public Sub ScopeAndDescriptorWithTheirCapitalisedForms()
         Dim p = Publicacion()
         p.idAmbito = 1
         p.ambitos = ambitos.Createambitos(1, "ÁMBITO nacional")
@@ -60,7 +60,7 @@ Public Class EntidadesTests
     End Sub
 
     <Fact>
-    Public Sub J7_NoScopeOrDescriptorGivesEmptyText()
+    Public Sub NoScopeOrDescriptorGivesEmptyText()
         Dim p = Publicacion()
         Assert.Equal("", p.Ambito)
         Assert.Equal("", p.AmbitoPrimeraMayus)
@@ -69,12 +69,12 @@ Public Class EntidadesTests
     End Sub
 
     <Fact>
-    Public Sub J8_WebLinkCarriesTheIdAndItsHash()
+    Public Sub WebLinkCarriesTheIdAndItsHash()
         Assert.Equal("42&cl=28aa347d19d90caf245de571af356f3f23d77d7d", Publicacion().EnlaceWeb)
     End Sub
 
     <Fact>
-    Public Sub J9_ReadyToSendKeepsTheFirstDateAndFalseClearsIt()
+    Public Sub ReadyToSendKeepsTheFirstDateAndFalseClearsIt()
         Dim p = Publicacion()
         Assert.False(p.ListoParaEnvio)
         p.ListoParaEnvio = True
@@ -90,7 +90,7 @@ Public Class EntidadesTests
     End Sub
 
     <Fact>
-    Public Sub J11_ImageFileIsTheSecondFileReference()
+    Public Sub ImageFileIsTheSecondFileReference()
         Dim p = Publicacion()
         Dim imagen = ficheros.Createficheros(7, publicaciones.TipoFicheroENUM.IMAGEN)
         p.FicheroImagen = imagen

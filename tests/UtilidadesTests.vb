@@ -21,7 +21,7 @@ Public Class UtilidadesTests
     End Function
 
     <Fact>
-    Public Sub J1_ObtieneCBDKeepsTheSettingsItPickedFirst()
+    Public Sub ObtieneCBDKeepsTheSettingsItPickedFirst()
         Utilidades.bdOC = Nothing
         Dim primera = Utilidades.ObtieneCBD(FuerzaCOAS:=True)
         Assert.Equal("servidor1.example\VD", primera.Servidor)
@@ -39,7 +39,7 @@ Public Class UtilidadesTests
     End Sub
 
     <Fact>
-    Public Sub J1_ObtieneCBDEnCOASOverwritesTheSharedSettings()
+    Public Sub ObtieneCBDEnCOASOverwritesTheSharedSettings()
         Utilidades.bdOC = Nothing
         Dim compartida = Utilidades.ObtieneCBD(FuerzaCOAS:=True)
         Assert.Same(compartida, Utilidades.ObtieneCBDEnCOAS())
@@ -48,7 +48,7 @@ Public Class UtilidadesTests
     End Sub
 
     <Fact>
-    Public Sub J1_ObtieneCBDExtAlwaysBuildsANewObject()
+    Public Sub ObtieneCBDExtAlwaysBuildsANewObject()
         Utilidades.bdOC = Nothing
         Dim externa = Utilidades.ObtieneCBDExt(forzarcoas:=True)
         Assert.Null(Utilidades.bdOC)
@@ -59,7 +59,7 @@ Public Class UtilidadesTests
     End Sub
 
     <Fact>
-    Public Sub J2_NuevaConexionOpensAContextFromGivenSettings()
+    Public Sub NuevaConexionOpensAContextFromGivenSettings()
         Using bd = Utilidades.NuevaConexion(Local(), AbrirConexion:=True)
             Assert.Equal(ConnectionState.Open, bd.Connection.State)
             Assert.Equal(600, bd.CommandTimeout)
@@ -69,7 +69,7 @@ Public Class UtilidadesTests
     End Sub
 
     <Fact>
-    Public Sub J3_SaveEventsFillDateAndUserOfNewPublications()
+    Public Sub SaveEventsFillDateAndUserOfNewPublications()
         Utilidades.bdOC = Local()
         Utilidades.idUsuario = 77
         Dim aplicacion As New tsWPF.tsUserControl
@@ -95,7 +95,7 @@ Public Class UtilidadesTests
     End Sub
 
     <Fact>
-    Public Sub J4_AhoraSqlServerGivesTheServerTimeOrTheLocalClock()
+    Public Sub AhoraSqlServerGivesTheServerTimeOrTheLocalClock()
         Using bd = Utilidades.NuevaConexion(Local(), AbrirConexion:=True)
             ' A session time zone far from this machine's tells the server's time from the local one.
             bd.ExecuteStoreCommand("SET time_zone = '+13:00'")
@@ -108,7 +108,7 @@ Public Class UtilidadesTests
     End Sub
 
     <Fact>
-    Public Sub J5_PublicationWithItsRelatedRowsIsStoredAndReadBack()
+    Public Sub PublicationWithItsRelatedRowsIsStoredAndReadBack()
         Dim id = Azar.Next(1000000, 2000000000)
         Dim idPublicacion As Integer
         Using bd = Utilidades.NuevaConexion(Local())
@@ -156,7 +156,7 @@ Public Class UtilidadesTests
     End Sub
 
     <Fact>
-    Public Sub J10_UserNameComesFromTheUsersTable()
+    Public Sub UserNameComesFromTheUsersTable()
         Utilidades.bdOC = Local()
         Dim id = Azar.Next(1000000, 2000000000)
         Using bd = Utilidades.NuevaConexion()
@@ -171,7 +171,7 @@ Public Class UtilidadesTests
     End Sub
 
     <Fact>
-    Public Sub J12_ObtieneContextoGivesTheContextOfAnEntity()
+    Public Sub ObtieneContextoGivesTheContextOfAnEntity()
         Using bd = Utilidades.NuevaConexion(Local())
             bd.usuarios.AddObject(usuarios.Createusuarios(Azar.Next(1000000, 2000000000), "Luis"))
             bd.SaveChanges()
