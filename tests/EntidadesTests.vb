@@ -2,7 +2,7 @@
 Public Class EntidadesTests
 
     Private Shared Function Publicacion() As publicaciones
-        Return publicaciones.Createpublicaciones(42, "T", "Convocante", "Fuente", 0, True, False, 0)
+        Return publicaciones.Createpublicaciones(42, "T", "Convocante", "Fuente", publicaciones.CircularENUM.NINGUNA, True, False, publicaciones.TipoPublicacionEnum.GENERAL)
     End Function
 
     Private Shared Function Modificacion(id As Integer, visible As Boolean, motivo As String, Optional aviso As tiposavisos = Nothing) As modificaciones
@@ -17,7 +17,7 @@ Public Class EntidadesTests
 
     <Fact>
     Public Sub RequiredPropertiesRefuseNothing()
-        Assert.ThrowsAny(Of ConstraintException)(Function() publicaciones.Createpublicaciones(1, Nothing, "C", "F", 0, True, False, 0))
+        Assert.ThrowsAny(Of ConstraintException)(Function() publicaciones.Createpublicaciones(1, Nothing, "C", "F", publicaciones.CircularENUM.NINGUNA, True, False, publicaciones.TipoPublicacionEnum.GENERAL))
         Assert.ThrowsAny(Of ConstraintException)(Function() ambitos.Createambitos(1, Nothing))
     End Sub
 
