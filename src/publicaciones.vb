@@ -619,7 +619,6 @@ Public Class publicaciones
                 ' "T", notice "B" on id 5 and notice "A" on id 3, the result is "T - <span
                 ' class="ColorAviso">B</span> - <span class="ColorAviso">A</span>".
                 Dim resul As List(Of bdOficinaConcursos.modificaciones) = Me.modificaciones.Where(Function(x) x.VisibleEnWeb).OrderByDescending(Function(x) x.idModificacion).ToList
-                Dim i As Integer = resul.Count
                 For Each item As bdOficinaConcursos.modificaciones In resul
                     If (item.idTipoAviso Is Nothing = False) Then '--- esto es un marrón. tengo informadas para los antiguos Término de inscripción prorrogado(237) y Término de inscripción de alegaciones prorrogado(238), pero los nuevos son Prórroga de admisión de méritos(261) y Prórroga de alegaciones(260)
                         ' The notice text comes from the tiposavisos reference, which has to be
@@ -627,7 +626,6 @@ Public Class publicaciones
                         ' modifications without one add nothing.
                         resultado = resultado & " - <span class=""ColorAviso"">" & item.tiposavisos.Aviso & "</span>"
                     End If
-                    i -= 1
                 Next
             End If
             ' When no visible modification carries a notice, the plain Titulo is returned with no
@@ -648,14 +646,12 @@ Public Class publicaciones
                 ' This uses the same filter and order as TituloExtendidoWeb, producing one
                 ' paragraph per notice. The result is "" when nothing qualifies.
                 Dim resul As List(Of bdOficinaConcursos.modificaciones) = Me.modificaciones.Where(Function(x) x.VisibleEnWeb).OrderByDescending(Function(x) x.idModificacion).ToList
-                Dim i As Integer = resul.Count
                 For Each item As bdOficinaConcursos.modificaciones In resul
                     If (item.idTipoAviso Is Nothing = False) Then '--- esto es un marrón. tengo informadas para los antiguos Término de inscripción prorrogado(237) y Término de inscripción de alegaciones prorrogado(238), pero los nuevos son Prórroga de admisión de méritos(261) y Prórroga de alegaciones(260)
                         ' As in TituloExtendidoWeb, tiposavisos must be loaded for rows that have
                         ' an idTipoAviso.
                         resultado = resultado & "<p>" & item.tiposavisos.Aviso & "</p>"
                     End If
-                    i -= 1
                 Next
             End If
             Return resultado
