@@ -403,8 +403,7 @@ Public Class Utilidades
             If bd Is Nothing Then bd = NuevaConexion(bdOC, False)
             ' SYSDATETIME returns datetime2, which maps to Date. First expects exactly one row to
             ' be present.
-            Dim ahora = bd.ExecuteStoreQuery(Of Date)("select  SYSDATETIME() as Ahora").First
-            Return ahora
+            Return bd.ExecuteStoreQuery(Of Date)("select  SYSDATETIME() as Ahora").First
         Catch ex As Exception
             Return Now
         End Try
