@@ -324,18 +324,18 @@ Public Class Utilidades
 
     Public Shared Function NuevaConexion(ByVal bd As tsl5.Datos.BBDD, Optional ByVal AbrirConexion As Boolean = False) As OFICINACONCURSOSEntities
         Try
-            Dim bdOC = Utilidades.Conectar(bd.Servidor, bd.DataBase, bd.Usuario, bd.Password, bd.Puerto, AbrirConexion:=AbrirConexion)
+            Dim cnn = Utilidades.Conectar(bd.Servidor, bd.DataBase, bd.Usuario, bd.Password, bd.Puerto, AbrirConexion:=AbrirConexion)
             ' In VB, ip = "" is also True when ip is Nothing. The first connection resolves the
             ' client IP and stores it in the shared field, and later connections reuse it without
             ' asking again.
-            bdOC.ip = If(ip = "", bdOC.ObtieneIPCliente, ip)
-            bdOC.CommandTimeout = 600
+            cnn.ip = If(ip = "", cnn.ObtieneIPCliente, ip)
+            cnn.CommandTimeout = 600
 
             If ip = "" Then
-                ip = bdOC.ip
+                ip = cnn.ip
             End If
 
-            Return bdOC
+            Return cnn
         Catch ex As Exception
             ' Rewrapping keeps the original message and puts the source exception in
             ' InnerException. Callers must look there for the specific exception type.
