@@ -3,7 +3,7 @@ Imports System.Configuration
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Utilidades: the settings it picks (never connected to), and the jobs that run against the
+''' Utilidades: the settings it picks (never connected to), and what it does against the
 ''' local MariaDB that run.sh sets up, whose settings come from App.config.
 ''' </summary>
 Public Class UtilidadesTests
